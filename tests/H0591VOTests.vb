@@ -92,11 +92,12 @@ Public Class H0591VOTests
         lstLine.Add("202," & mstrDir & ",OK,7")
         Dim strOld As String = MakeOK("OK", 30)
         Dim strToday As String = MakeOK("OK", 0)
+        Dim fncMain As Func(Of Boolean) = Function()
+                                              ModH0591VO_Start.Main({strDef})
+                                              Return True
+                                          End Function
         IO.File.WriteAllLines(strDef, lstLine)
-        RunClosing(Function()
-                       ModH0591VO_Start.Main({strDef})
-                       Return True
-                   End Function)
+        RunClosing(fncMain)
         Assert.False(mblnShown)
         Assert.False(IO.File.Exists(strOld))
         Assert.True(IO.File.Exists(strToday))
@@ -105,10 +106,7 @@ Public Class H0591VOTests
         lstLine.RemoveAt(0)
         IO.File.WriteAllLines(strDef, lstLine)
         MakeOK("OK", 30)
-        RunClosing(Function()
-                       ModH0591VO_Start.Main({strDef})
-                       Return True
-                   End Function)
+        RunClosing(fncMain)
         Assert.True(mblnShown)
         Assert.True(IO.File.Exists(strOld))
         Assert.True(IO.File.Exists(strToday))
