@@ -380,12 +380,10 @@ Module ModH0591MTA_Main
         ' The pattern only picks files named prefix_*.csv directly in the folder, not in
         ' subfolders. If the folder does not exist, GetFiles throws before anything is deleted.
         For Each strFile In System.IO.Directory.GetFiles(strPath, strFileNm & "_*.csv")
-            ' Removing the folder, the separator and "prefix_" part and ".csv" must leave only the
-            ' yyyyMMdd digits. This only works when strPath has no trailing separator and the name uses
-            ' lowercase ".csv", because Replace is case-sensitive. Any other remainder makes CInt
-            ' throw, which ends the loop and leaves the later files undeleted.
-            intDate = CInt(Replace(Replace(Replace(strFile, strPath, ""), IO.Path.DirectorySeparatorChar & strFileNm & "_", ""), ".csv", ""))
-            If intDate < intDelDate Then
+            ' The yyyyMMdd date is the eight characters after "prefix_" in the file name, whatever
+            ' follows them and however the folder or the extension is written. A file without a
+            ' number there is skipped.
+            If Integer.TryParse(Left(Mid(IO.Path.GetFileNameWithoutExtension(strFile), Len(strFileNm) + 2), 8), intDate) AndAlso intDate < intDelDate Then
                 '削除処理
                 System.IO.File.Delete(strFile)
             End If

@@ -42,9 +42,9 @@ Public Class H0591VOTests
         Return RunClosing(AddressOf Check小計値引指定)
     End Function
 
-    'days 日前の日付のＯＫファイルを作る
-    Private Function MakeOK(ByVal strPrefix As String, ByVal intDays As Integer) As String
-        Dim strFile As String = IO.Path.Combine(mstrDir, strPrefix & "_" & Format(Now.AddDays(-intDays), "yyyyMMdd") & ".csv")
+    'days 日前の日付のＯＫファイルを作る（日付の後に strTail を付ける）
+    Private Function MakeOK(ByVal strPrefix As String, ByVal intDays As Integer, Optional ByVal strTail As String = "") As String
+        Dim strFile As String = IO.Path.Combine(mstrDir, strPrefix & "_" & Format(Now.AddDays(-intDays), "yyyyMMdd") & strTail & ".csv")
         IO.File.WriteAllText(strFile, "")
         Return strFile
     End Function
@@ -75,13 +75,14 @@ Public Class H0591VOTests
 
     <Fact>
     Public Sub SubOK_FIle_Delete_保存日数より古いファイルだけ削除()
-        gudt項目Data(202).strDummy = mstrDir
+        '末尾に区切り文字の付いたフォルダ、日付の後に文字の付いたファイル
+        gudt項目Data(202).strDummy = mstrDir & IO.Path.DirectorySeparatorChar
         gudt項目Data(202).strName = "OK"
         gudt項目Data(202).intFlag = 7
-        Dim strOld As String = MakeOK("OK", 8)
-        Dim strKeep() As String = {MakeOK("OK", 7), MakeOK("OK", 0), MakeOK("NG", 30)}
+        Dim strOld() As String = {MakeOK("OK", 8), MakeOK("OK", 30, "_2")}
+        Dim strKeep() As String = {MakeOK("OK", 7), MakeOK("OK", 0), MakeOK("NG", 30), MakeOK("OK", 0, "_2")}
         SubOK_FIle_Delete()
-        Assert.False(IO.File.Exists(strOld))
+        Assert.All(strOld, Sub(strFile) Assert.False(IO.File.Exists(strFile)))
         Assert.All(strKeep, Sub(strFile) Assert.True(IO.File.Exists(strFile)))
     End Sub
 
