@@ -406,12 +406,12 @@ Module ModH0591MTA_Main
         ElseIf gudt項目Data(9).intFlag = 0 Then
             '行番号
             strMSG = gudt項目Data(9).strName & " は必須のCSV項目です"
-        ElseIf gudt項目Data(C_読込).intFlag = 0 Then
+        ElseIf gudt項目Data(10).intFlag = 0 Then
             '数量
-            strMSG = gudt項目Data(C_読込).strName & " は必須のCSV項目です"
-        ElseIf gudt項目Data(C_検索).intFlag = 0 Then
+            strMSG = gudt項目Data(10).strName & " は必須のCSV項目です"
+        ElseIf gudt項目Data(11).intFlag = 0 Then
             '売上金額
-            strMSG = gudt項目Data(C_検索).strName & " は必須のCSV項目です"
+            strMSG = gudt項目Data(11).strName & " は必須のCSV項目です"
         ElseIf gudt項目Data(18).intFlag = 0 Then
             '値引金額
             strMSG = gudt項目Data(18).strName & " は必須のCSV項目です"
