@@ -33,16 +33,16 @@ Public Class H0591VOTests
         End Using
     End Function
 
-    '必須項目を指定して確認する
-    Private Function Check(ParamArray intFlag1() As Integer) As Boolean
+    '必須項目と追加の項目を指定して確認する
+    Private Function Check(ParamArray int追加() As Integer) As Boolean
         Array.Clear(gudt項目Data, 0, gudt項目Data.Length)
-        For Each intIdx As Integer In mint必須.Concat(intFlag1)
+        For Each intIdx As Integer In mint必須.Concat(int追加)
             gudt項目Data(intIdx).intFlag = 1
         Next
         Return RunClosing(AddressOf Check小計値引指定)
     End Function
 
-    'days 日前の日付のＯＫファイルを作る（日付の後に strTail を付ける）
+    'intDays 日前の日付のＯＫファイルを作る（日付の後に strTail を付ける）
     Private Function MakeOK(ByVal strPrefix As String, ByVal intDays As Integer, Optional ByVal strTail As String = "") As String
         Dim strFile As String = IO.Path.Combine(mstrDir, strPrefix & "_" & Format(Now.AddDays(-intDays), "yyyyMMdd") & strTail & ".csv")
         IO.File.WriteAllText(strFile, "")
