@@ -451,18 +451,12 @@ Module ModH0591MTA_Main
         Return False
     End Function
 
-    ''' <summary>
-    ''' This is False by default.
-    ''' </summary>
     Public gblnAutoRun As Boolean = False           '自動実行かどうか
     ''' <summary>
     ''' This stays at -1 until a start position is set.
     ''' </summary>
     Public gintUrtzM_Co_StartIdx As Integer = -1    '自動実行時の取込済レコードの開始レコード位置
 
-    ''' <summary>
-    ''' This starts at 0 and is changed only by assignment elsewhere.
-    ''' </summary>
     Public gdec小計値引対象額 As Decimal = 0
 
 
